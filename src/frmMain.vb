@@ -311,7 +311,7 @@ Imports System.ComponentModel
         builder.Append(key.GetValue("Identifier"))
         builder.Append(key.GetValue("ProcessorNameString"))
         Dim osKey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion")
-        builder.Append(key.GetValue("ProductId"))
+        builder.Append(osKey.GetValue("ProductId"))
         builder.Append(Environment.OSVersion)
         builder.Append(Environment.SystemDirectory)
 
@@ -356,7 +356,7 @@ Imports System.ComponentModel
 
             ' GDI+ reports an unrecognised or corrupt image file as an out-of-memory error, so
             ' that message is shown to the user as a format problem.
-            If ex.Message = "Out of memory." Then
+            If TypeOf ex Is OutOfMemoryException Then
                 MsgBox(myFileInfo.Name + " is not in a recognised image file format", MsgBoxStyle.Exclamation)
             Else
                 MsgBox("Error loading file " + myFileInfo.Name + " :-" + vbCrLf + ex.Message, MsgBoxStyle.Critical)
@@ -1173,7 +1173,7 @@ Imports System.ComponentModel
 
     Private Sub Process_Full_image(ByVal Save As Boolean)
         ' Display the processed output in a new window, optionally saving it.
-        Dim frmImage As New ImageForm
+        Dim frmImage As New frmPicView
         Dim feature_size As Single
 
         If Me.EnableProcess Then
@@ -1183,7 +1183,7 @@ Imports System.ComponentModel
                 If tabControl.SelectedTab.Name = "tabFullGlobe" Then
                     ' Passing 2.1 · rad as globesize makes scale about 1 when the edge setting is
                     ' 0. The full globe is then rendered at the photograph's own resolution.
-                    frmImage.PictureBox1.Image = globeMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, 2.1 * rad, True)
+                    frmImage.pboOutput.Image = globeMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, 2.1 * rad, True)
 
                 Else
                     ' Determine the required zoom factor
@@ -1196,14 +1196,14 @@ Imports System.ComponentModel
                     End Try
 
                     'Create an orbit image
-                    frmImage.PictureBox1.Image = mapMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, pixels, pixels, Me.Feature, feature_size)
+                    frmImage.pboOutput.Image = mapMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, pixels, pixels, Me.Feature, feature_size)
 
                 End If
 
                 If Me.evaluation Then
                     ' The evaluation notice is drawn onto the output bitmap itself, so it appears
                     ' in both the viewer and any saved file.
-                    Dim grf As Graphics = Graphics.FromImage(frmImage.PictureBox1.Image)
+                    Dim grf As Graphics = Graphics.FromImage(frmImage.pboOutput.Image)
                     grf.DrawString("PlanetWarp " + _license_state, New Font("Verdana", 11, FontStyle.Regular), Brushes.Yellow, 0, 0)
                 End If
 

@@ -6,6 +6,19 @@ Public Class frmPicView
     End Sub
 
     Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSave.Click
+        save_image()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the whole image fitted into the window, keeping its aspect ratio. The image itself,
+    ''' and so the saved file, keeps its full size.
+    ''' </summary>
+    Public Sub DoZoomAuto()
+        pboOutput.Dock = DockStyle.Fill
+        pboOutput.SizeMode = PictureBoxSizeMode.Zoom
+    End Sub
+
+    Public Sub save_image()
         Try
             If Me.sfdOutput.ShowDialog() = DialogResult.OK Then
                 ' FilterIndex is 1-based and follows the pair order in sfdOutput.Filter, so
