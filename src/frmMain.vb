@@ -134,8 +134,9 @@ Imports System.ComponentModel
     End Sub
 
     Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopy.Click
-        ' Copies the thumbnail shown in the box, not a full-size render.
-        Clipboard.SetDataObject(pboOutput.Image)
+        ' Copies the thumbnail shown in the box, not a full-size render. Before any output there is
+        ' nothing to copy.
+        If Not pboOutput.Image Is Nothing Then Clipboard.SetDataObject(pboOutput.Image)
     End Sub
 
     Private Sub mnuPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPaste.Click
@@ -1165,7 +1166,7 @@ Imports System.ComponentModel
             ' Rendering at full size waits five times as long as the low-res render took.
             ' ElapsedTime is in seconds, hence the factor of 1000 for the millisecond Interval.
             ' For example, a 0.02 s preview gives a 100 ms delay.
-            tmrGlobe.Interval = Math.Max((swatch.ElapsedTime * 1000) * 5, 0.5)
+            tmrGlobe.Interval = Math.Max((swatch.ElapsedTime * 1000) * 5, 1)
             tmrGlobe.Enabled = True
         End If
 

@@ -9,4 +9,12 @@ Public Class PasteTests
         Assert.Equal("Click on 5 points along the limb of the planet.", form.StatusBar.Panels(0).Text)
     End Sub
 
+    <Fact>
+    Public Sub Copy_BeforeAnyOutput_LeavesTheClipboardAsItWas()
+        Clipboard.SetText("before")
+        Dim form As New frmMain
+        CallPrivate(form, "mnuCopy_Click", form, EventArgs.Empty)
+        Assert.Equal("before", Clipboard.GetText())
+    End Sub
+
 End Class

@@ -25,6 +25,16 @@ Public Class RenderingTests
     End Sub
 
     <Fact>
+    Public Sub ZoomSlider_AfterARenderOfNoTime_ArmsTheFullSizeTimer()
+        Dim form As New frmMain
+        Dim watch As Stopwatch = PrivateField(form, "swatch")
+        watch.Start("")
+        watch.Done()
+        CallPrivate(form, "trbZoom_Scroll", form.trbZoom, EventArgs.Empty)
+        Assert.True(form.tmrGlobe.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub Globe_FacesTheDiscCentre_TurnsWithLongitude_AndRefusesClicksOffTheDisc()
         Dim form As frmMain = FittedForm(True)
         AssertNear(Yellow, ColourAt(form.pboOutput.Image, 0.5))
