@@ -628,11 +628,13 @@ Imports System.ComponentModel
 
     Private Sub plot_feature_point(ByRef data As Point)
         Dim size As Integer
+        Dim oldBmp As Bitmap = OriginalBmp
 
         'Size dot to be proportional to current image size
         size = Math.Max(4, ViewBmp.Height / 100)
 
         'Delete the old marker
+        g.Dispose()
         OriginalBmp = CType(ViewBmp.Clone, Bitmap)
         g = Graphics.FromImage(OriginalBmp)
         ' nudEdge is a percentage, -10 to 5 in 0.1 steps according to its designer settings. For
@@ -642,6 +644,7 @@ Imports System.ComponentModel
         'Draw the point
         g.FillEllipse(Brushes.Cyan, data.X - size \ 2, data.Y - size \ 2, size, size)
         pboOriginal.Image = OriginalBmp
+        oldBmp.Dispose()
         pboOriginal.Invalidate()  'Delete the old image
         pboOriginal.Refresh()    'Display the new one
 
@@ -714,6 +717,7 @@ Imports System.ComponentModel
         grph = Graphics.FromImage(newMap)
         ' Set the bitmap background to black
         grph.FillRectangle(Brushes.Black, rec)
+        grph.Dispose()
 
         'Set map centre
         mapCentre = New Vector(mapWidth / 2, mapHeight / 2, 0)
@@ -903,6 +907,7 @@ Imports System.ComponentModel
         grph = Graphics.FromImage(newMap)
         ' Set the bitmap background to black
         grph.FillRectangle(Brushes.Black, rect)
+        grph.Dispose()
 
         u = 0
         v = New Vector
