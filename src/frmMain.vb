@@ -51,7 +51,6 @@ Imports System.ComponentModel
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cmd, Equal As String
-        Dim myFileInfo As System.IO.FileInfo
 
         check_license("PlanetWarp")
         MessageLog("To load the original image use File, Open or Drag and Drop onto this form")
@@ -141,7 +140,6 @@ Imports System.ComponentModel
 
     Private Sub mnuPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPaste.Click
         Dim Data() As String
-        Dim o As Object
         Dim f As Image
 
         Me.Text = Base_Form_Text
@@ -424,8 +422,6 @@ Imports System.ComponentModel
     End Function
 
     Private Sub open_image(ByVal SourceImage As System.Drawing.Image)
-        Dim tmp As Bitmap
-
         'Save source image in Original bitmap
         OriginalBmp = CType(SourceImage.Clone(), Bitmap)
 
@@ -504,7 +500,6 @@ Imports System.ComponentModel
     End Sub
 
     Private Sub pboOriginal_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pboOriginal.MouseDown
-        Dim newCentre As Point
         Dim oldTilt, oldCM As Single
         Dim latpt, newTilt, newCM As Single
 
@@ -522,7 +517,6 @@ Imports System.ComponentModel
                             Try
                                 'Find circle defining the edge of the planet
                                 solve_circle(LimbPoints, NPoints, Centre, rad)
-                                rad = rad
                                 plot_circle(Centre, rad)
                                 EnableProcess = True
                                 ClickMode = 1
@@ -662,7 +656,6 @@ Imports System.ComponentModel
         Dim td As New Mapack.Matrix(ndata, 3)
         Dim tdd As New Mapack.Matrix(3, 1)
         Dim ty As New Mapack.Matrix(ndata, 1)
-        Dim yycalc As New Mapack.Matrix(ndata, 1)
 
         For i = 0 To ndata - 1
             ' Make matrices
@@ -677,9 +670,6 @@ Imports System.ComponentModel
 
         'Solve least squares with correction of errors
         tdd = td.Solve(ty)
-
-        'Calculate the calculated outputs
-        yycalc = td.Multiply(tdd)
 
         ' r² = a² + b² - c. For example, points on a circle centred at (100, 50) with radius 10
         ' give c = 10000 + 2500 - 100 = 12400, and sqrt(10000 + 2500 - 12400) = 10.
@@ -866,7 +856,6 @@ Imports System.ComponentModel
         ' procedure.
 
         Dim c, v As Vector
-        Dim u As Integer
         Dim threshold, radsqd As Single
         Dim tilt, cm, pa, scale As Single
         Dim rotx, roty, rotz As Vector
@@ -909,7 +898,6 @@ Imports System.ComponentModel
         grph.FillRectangle(Brushes.Black, rect)
         grph.Dispose()
 
-        u = 0
         v = New Vector
         prime = New Vector
         translation = New Vector
@@ -1117,7 +1105,6 @@ Imports System.ComponentModel
 
 
     Private Sub tmrGlobe_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrGlobe.Tick
-        Dim t As Integer
         ' One-shot: the timer disables itself, and a redisplay at this size does not re-arm it.
         tmrGlobe.Enabled = False
         ' Renders at the thumbnail box width, which replaces the Low_res preview.
@@ -1137,7 +1124,6 @@ Imports System.ComponentModel
 
     Private Sub redisplay_thumbnail(ByVal size As Integer)
         Dim feature_size As Single
-        Dim t1, t2, t3 As Integer
 
 
         ' Every redraw first stops the timer. Repeated slider moves therefore keep restarting the
@@ -1269,7 +1255,6 @@ Imports System.ComponentModel
 
     Private Sub frmMain_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop
         Dim Data() As String
-        Dim o As Object
         Dim f As Image
 
         Try
