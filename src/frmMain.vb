@@ -370,13 +370,9 @@ Imports System.ComponentModel
         'Open and resize source file
         '
 
-        With ofdOriginal
-
-            If ofdOriginal.ShowDialog = DialogResult.OK Then
-                Open_From_File(ofdOriginal.FileName)
-            End If
-
-        End With
+        If ofdOriginal.ShowDialog = DialogResult.OK Then
+            Open_From_File(ofdOriginal.FileName)
+        End If
 
     End Sub
 
@@ -1135,7 +1131,7 @@ Imports System.ComponentModel
             ' Full globe view
             If (tabControl.SelectedTab.Name = "tabFullGlobe") Then
                 ' Angles are shown in whole degrees, straight from the slider values.
-                StatusBar.Panels(1).Text = "Rot.=" & Math.Floor(trbPA.Value) & " Long.=" & Math.Floor(trbCM.Value) & " Lat.=" & Math.Floor(trbTilt.Value)
+                StatusBar.Panels(1).Text = "Rot.=" & trbPA.Value & " Long.=" & trbCM.Value & " Lat.=" & trbTilt.Value
                 pboOutput.Image = globeMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, size, False)
             Else ' Orbiter view
                 'Determine the required zoom factor
