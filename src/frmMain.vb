@@ -1081,7 +1081,7 @@ Imports System.ComponentModel
     End Function
 
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
-        trbZoom.Value = Low_res
+        trbZoom.Value = (trbZoom.Maximum - trbZoom.Minimum) / 2
         ' Position 50 gives a zoom of about 1.0, the same as the value set when an image is
         ' opened.
         zoom = 0.1 * Math.Exp(0.0461 * trbZoom.Value)
