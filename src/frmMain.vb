@@ -50,7 +50,7 @@ Imports System.ComponentModel
     Const j As Integer = 3  'Odd exponent in cusp
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim cmd, Equal As String
+        Dim cmd, trimChars As String
 
         check_license("PlanetWarp")
         MessageLog("To load the original image use File, Open or Drag and Drop onto this form")
@@ -63,10 +63,10 @@ Imports System.ComponentModel
         Base_Form_Text = "PlanetWarp V2"
 
         'If a file/image has been selected for this instance, then load it
-        Equal = " " + """"
+        trimChars = " " + """"
         ' Trims spaces and double quotes from both ends, so a quoted path passed on the command
         ' line opens as a plain path.
-        cmd = Microsoft.VisualBasic.Command.Trim(Equal.ToCharArray)
+        cmd = Microsoft.VisualBasic.Command.Trim(trimChars.ToCharArray)
 
         If cmd <> "" Then
             Try
@@ -852,7 +852,7 @@ Imports System.ComponentModel
         ' procedure.
 
         Dim c, v As Vector
-        Dim threshold, radsqd As Single
+        Dim distsqd, radsqd As Single
         Dim tilt, cm, pa, scale As Single
         Dim rotx, roty, rotz As Vector
         Dim bmdInp, bmdOut As System.Drawing.Imaging.BitmapData
@@ -973,11 +973,11 @@ Imports System.ComponentModel
                 v = targetRay.subtract(targetCentre)
 
                 'Is pixel within bounds
-                threshold = v.lengthSquared
-                If threshold <= radsqd Then
+                distsqd = v.lengthSquared
+                If distsqd <= radsqd Then
 
                     'if so calc missing z coordinate
-                    v.z = Math.Sqrt(radsqd - threshold)
+                    v.z = Math.Sqrt(radsqd - distsqd)
 
                     'Find corresponding point on map by taking plane cut through sphere at correct position
                     'carry this out by  taking the dot product of the vector v onto the direction vectors governing the plane
@@ -1119,7 +1119,7 @@ Imports System.ComponentModel
     End Sub
 
     Private Sub redisplay_thumbnail(ByVal size As Integer)
-        Dim feature_size As Single
+        Dim mapScale As Single
 
 
         ' Every redraw first stops the timer. Repeated slider moves therefore keep restarting the
@@ -1139,12 +1139,12 @@ Imports System.ComponentModel
                     ' mapScale · size equals Max(H, W) / (4 · zoom · rad), so the thumbnail and
                     ' the full image cover the same field of view at different resolutions. Larger
                     ' zoom gives a smaller scale and a closer view.
-                    feature_size = Math.Max(ViewBmp.Height, ViewBmp.Width) / (4 * zoom * rad * size)
+                    mapScale = Math.Max(ViewBmp.Height, ViewBmp.Width) / (4 * zoom * rad * size)
                 Catch ex As Exception
-                    feature_size = 1
+                    mapScale = 1
                 End Try
 
-                pboOutput.Image = mapMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, size, size, Me.Feature, feature_size)
+                pboOutput.Image = mapMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, size, size, Me.Feature, mapScale)
 
             End If
         End If
@@ -1162,7 +1162,7 @@ Imports System.ComponentModel
     Private Sub Process_Full_image(ByVal Save As Boolean)
         ' Display the processed output in a new window, optionally saving it.
         Dim frmImage As New frmPicView
-        Dim feature_size As Single
+        Dim mapScale As Single
 
         If Me.EnableProcess Then
 
@@ -1178,13 +1178,13 @@ Imports System.ComponentModel
                     Try
                         ' Uses the chosen output size where the thumbnail uses its own size, so
                         ' the field of view matches the preview.
-                        feature_size = Math.Max(ViewBmp.Height, ViewBmp.Width) / (4 * zoom * rad * pixels)
+                        mapScale = Math.Max(ViewBmp.Height, ViewBmp.Width) / (4 * zoom * rad * pixels)
                     Catch ex As Exception
-                        feature_size = 1
+                        mapScale = 1
                     End Try
 
                     'Create an orbit image
-                    frmImage.pboOutput.Image = mapMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, pixels, pixels, Me.Feature, feature_size)
+                    frmImage.pboOutput.Image = mapMaker(ViewBmp, (1 + (nudEdge.Value / 100)) * rad, Me.Centre, pixels, pixels, Me.Feature, mapScale)
 
                 End If
 
