@@ -1,7 +1,7 @@
 ''' <summary>
-''' A 3-D vector. Px and Qy turn it about the x and the y axis by the same passive rotations as
-''' the Rx and Ry matrices of globeMaker; Px(pi) turns image coordinates (y down) into the frame
-''' of the renderers and back.
+''' A 3-D vector. rotateX and rotateY turn it about the x and the y axis by the same passive
+''' rotations as the Rx and Ry matrices of globeMaker; rotateX(pi) turns image coordinates (y down)
+''' into the frame of the renderers and back.
 ''' </summary>
 Public Class Vector
 
@@ -42,11 +42,11 @@ Public Class Vector
         End Get
     End Property
 
-    Public Function Px(ByVal angle As Double) As Vector
+    Public Function rotateX(ByVal angle As Double) As Vector
         Return New Vector(x, y * Math.Cos(angle) + z * Math.Sin(angle), -y * Math.Sin(angle) + z * Math.Cos(angle))
     End Function
 
-    Public Function Qy(ByVal angle As Double) As Vector
+    Public Function rotateY(ByVal angle As Double) As Vector
         Return New Vector(x * Math.Cos(angle) - z * Math.Sin(angle), y, x * Math.Sin(angle) + z * Math.Cos(angle))
     End Function
 

@@ -731,7 +731,7 @@ Imports System.ComponentModel
         featureRay = featureRay.subtract(centreRay)
 
         ' convert to spherical polars and then find orientation of sat and planet
-        Dim featurePolar As Vector = featureRay.Px(Math.PI)
+        Dim featurePolar As Vector = featureRay.rotateX(Math.PI)
 
         ' alpha and alphay are the two angles that turn the view towards the feature, taken from
         ' its offset from the disc centre in units of imageRadius. They are computed once, outside
@@ -761,7 +761,7 @@ Imports System.ComponentModel
                 pixelRay.make(xp, yp, 0)
                 ' Work out the vector from the mapCentre to the orbiter view pixel that's to be mapped
                 ' and convert from width & height coords to polar spherical coords
-                Polar = pixelRay.subtract(mapCentre).Px(Math.PI)
+                Polar = pixelRay.subtract(mapCentre).rotateX(Math.PI)
 
                 'Transform the coords to account for zoom
                 imageRay = Polar.multiply(mapScale)
@@ -774,9 +774,9 @@ Imports System.ComponentModel
                 targetRay = targetRay.multiply(imageRadius)
 
                 'Rotate the targetRay vector towards the feature of interest
-                p2 = targetRay.Px(alpha).Qy(-alphay)
+                p2 = targetRay.rotateX(alpha).rotateY(-alphay)
 
-                imagePolar = p2.Px(Math.PI)   ' convert to spherical polars
+                imagePolar = p2.rotateX(Math.PI)   ' convert to spherical polars
                 imageOffset = imagePolar.add(centreRay)
                 ' Only rays whose rotated z is positive are sampled. Everything else keeps the
                 ' black fill.
